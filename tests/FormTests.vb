@@ -82,4 +82,11 @@ Public Class FormTests
         End Using
         Assert.Equal("GalsaNor Maker", Seen)
     End Sub
+
+    <Fact>
+    Public Sub HasStringFindsOnlyNonEmptyWordsInTarget()
+        Assert.True(Form1.HasString("myGmapAddMarker(mygmap_map,1,2,'a');", "myGmapAddMarker(mygmap_map"))
+        Assert.False(Form1.HasString("var mygmap_map = myGmapInit('mygmap', 1, 2, 9);", "myGmapAddMarker(mygmap_map"))
+        Assert.False(Form1.HasString("myGmapAddMarker(mygmap_map,1,2,'a');", ""))
+    End Sub
 End Class
