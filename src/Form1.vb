@@ -72,30 +72,42 @@ Public Class Form1
             Dim utf8 As Encoding = Encoding.GetEncoding("EUC-JP")
             Dim sjis As Encoding = Encoding.GetEncoding(932)
 
-            While Region <= 10
-                ' Region runs from 1 to 10. It indexes RIDO directly and the zero-based control
-                ' arrays at Region - 1.
-                If CB(Region - 1).Checked = True Then
-                    Label(Region - 1).Text = "取得中"
-                    ' This lets the label repaint before the blocking download.
-                    Application.DoEvents()
-                    Using wc As New System.Net.WebClient()
-                        Using stream2 As System.IO.Stream = wc.OpenRead(RIDO(Region))
+            ' A failed download or read closes and deletes the temp file, shows the error and
+            ' enables the buttons again.
+            Try
+                While Region <= 10
+                    ' Region runs from 1 to 10. It indexes RIDO directly and the zero-based control
+                    ' arrays at Region - 1.
+                    If CB(Region - 1).Checked = True Then
+                        Label(Region - 1).Text = "取得中"
+                        ' This lets the label repaint before the blocking download.
+                        Application.DoEvents()
+                        Using wc As New System.Net.WebClient()
+                            Using stream2 As System.IO.Stream = wc.OpenRead(RIDO(Region))
 
-                            Using sr2 As New System.IO.StreamReader(stream2, utf8)
-                                Dim reader2 As String = sr2.ReadToEnd()
-                                ' The page is decoded as EUC-JP and written through the Shift_JIS
-                                ' writer. Its own line breaks carry into the temp file, so each
-                                ' marker call can be read back as one line.
-                                bWriter2.WriteLine(sjis.GetString(Encoding.Convert(utf8, sjis, utf8.GetBytes(reader2))))
+                                Using sr2 As New System.IO.StreamReader(stream2, utf8)
+                                    Dim reader2 As String = sr2.ReadToEnd()
+                                    ' The page is decoded as EUC-JP and written through the Shift_JIS
+                                    ' writer. Its own line breaks carry into the temp file, so each
+                                    ' marker call can be read back as one line.
+                                    bWriter2.WriteLine(sjis.GetString(Encoding.Convert(utf8, sjis, utf8.GetBytes(reader2))))
+                                End Using
                             End Using
                         End Using
-                    End Using
-                    Label(Region - 1).Text = "取得済み"
-                End If
+                        Label(Region - 1).Text = "取得済み"
+                    End If
 
-                Region = Region + 1
-            End While
+                    Region = Region + 1
+                End While
+            Catch ex As Exception
+                bWriter2.Close()
+                System.IO.File.Delete(SaveFileDialog1.FileName & "tmp")
+                MessageBox.Show(ex.Message)
+                Button1.Enabled = True
+                Button2.Enabled = True
+                Button3.Enabled = True
+                Exit Sub
+            End Try
             bWriter2.Close()
 
             ' Encoding.Default is the system ANSI code page. It matches the Shift_JIS temp file

@@ -92,4 +92,18 @@ Public Class FetchTests
             Assert.All(Labels(F), Sub(Text) Assert.Equal("未取得", Text))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub UnreachableSiteEnablesButtonsAgain()
+        ' Nothing listens on port 1, so the download fails.
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", 1)
+        Using F As New Form1()
+            F.Show()
+            FormTests.Find(Of CheckBox)(F, "CheckBox1").Checked = True
+            Fetch(F, IO.Path.Combine(Folder, "poi.csv"))
+            For Each Name As String In {"Button1", "Button2", "Button3"}
+                Assert.True(FormTests.Find(Of Button)(F, Name).Enabled)
+            Next
+        End Using
+    End Sub
 End Class
