@@ -110,9 +110,8 @@ Public Class Form1
             End Try
             bWriter2.Close()
 
-            ' Encoding.Default is the system ANSI code page. It matches the Shift_JIS temp file
-            ' only where that page is 932.
-            Reader = New System.IO.StreamReader(SaveFileDialog1.FileName & "tmp", System.Text.Encoding.Default)
+            ' The temp file is read back in the Shift_JIS it was written in.
+            Reader = New System.IO.StreamReader(SaveFileDialog1.FileName & "tmp", System.Text.Encoding.GetEncoding("Shift_Jis"))
             Dim bWriter3 As StreamWriter = New StreamWriter(SaveFileDialog1.FileName, False, _
                     System.Text.Encoding.GetEncoding("Shift_Jis"))
             i = 0
