@@ -56,18 +56,18 @@ Public Class Form1
             ' is written.
             bWriter2 = New StreamWriter(SaveFileDialog1.FileName & "tmp", False, _
                 System.Text.Encoding.GetEncoding("Shift_Jis"))
-            Dim RIDO(10) As String
+            Dim RegionUrl(10) As String
 
-            RIDO(1) = "http://poi-maps.example/modules/mygmap/?lat=142.5&lng=43.5&z=10"
-            RIDO(2) = "http://poi-maps.example/modules/mygmap/?lat=140.7&lng=39.5&z=10"
-            RIDO(3) = "http://poi-maps.example/modules/mygmap/?lat=139.5&lng=35.6&z=9"
-            RIDO(4) = "http://poi-maps.example/modules/mygmap/?lat=136.9&lng=36.5&z=9"
-            RIDO(5) = "http://poi-maps.example/modules/mygmap/?lat=137.3&lng=35.4&z=9"
-            RIDO(6) = "http://poi-maps.example/modules/mygmap/?lat=135.4&lng=34.5&z=9"
-            RIDO(7) = "http://poi-maps.example/modules/mygmap/?lat=132.6&lng=34.9&z=9"
-            RIDO(8) = "http://poi-maps.example/modules/mygmap/?lat=133.4&lng=33.6&z=9"
-            RIDO(9) = "http://poi-maps.example/modules/mygmap/?lat=129.9&lng=32.2&z=10"
-            RIDO(10) = "http://poi-maps.example/modules/mygmap/?lat=128.6&lng=27.3&z=10"
+            RegionUrl(1) = "http://poi-maps.example/modules/mygmap/?lat=142.5&lng=43.5&z=10"
+            RegionUrl(2) = "http://poi-maps.example/modules/mygmap/?lat=140.7&lng=39.5&z=10"
+            RegionUrl(3) = "http://poi-maps.example/modules/mygmap/?lat=139.5&lng=35.6&z=9"
+            RegionUrl(4) = "http://poi-maps.example/modules/mygmap/?lat=136.9&lng=36.5&z=9"
+            RegionUrl(5) = "http://poi-maps.example/modules/mygmap/?lat=137.3&lng=35.4&z=9"
+            RegionUrl(6) = "http://poi-maps.example/modules/mygmap/?lat=135.4&lng=34.5&z=9"
+            RegionUrl(7) = "http://poi-maps.example/modules/mygmap/?lat=132.6&lng=34.9&z=9"
+            RegionUrl(8) = "http://poi-maps.example/modules/mygmap/?lat=133.4&lng=33.6&z=9"
+            RegionUrl(9) = "http://poi-maps.example/modules/mygmap/?lat=129.9&lng=32.2&z=10"
+            RegionUrl(10) = "http://poi-maps.example/modules/mygmap/?lat=128.6&lng=27.3&z=10"
 
             Dim utf8 As Encoding = Encoding.GetEncoding("EUC-JP")
             Dim sjis As Encoding = Encoding.GetEncoding(932)
@@ -76,14 +76,14 @@ Public Class Form1
             ' enables the buttons again.
             Try
                 While Region <= 10
-                    ' Region runs from 1 to 10. It indexes RIDO directly and the zero-based control
-                    ' arrays at Region - 1.
+                    ' Region runs from 1 to 10. It indexes RegionUrl directly and the zero-based
+                    ' control arrays at Region - 1.
                     If CB(Region - 1).Checked = True Then
                         Label(Region - 1).Text = "取得中"
                         ' This lets the label repaint before the blocking download.
                         Application.DoEvents()
                         Using wc As New System.Net.WebClient()
-                            Using stream2 As System.IO.Stream = wc.OpenRead(RIDO(Region))
+                            Using stream2 As System.IO.Stream = wc.OpenRead(RegionUrl(Region))
 
                                 Using sr2 As New System.IO.StreamReader(stream2, utf8)
                                     Dim reader2 As String = sr2.ReadToEnd()
