@@ -69,7 +69,7 @@ Public Class Form1
             RegionUrl(9) = "http://poi-maps.example/modules/mygmap/?lat=129.9&lng=32.2&z=10"
             RegionUrl(10) = "http://poi-maps.example/modules/mygmap/?lat=128.6&lng=27.3&z=10"
 
-            Dim utf8 As Encoding = Encoding.GetEncoding("EUC-JP")
+            Dim eucjp As Encoding = Encoding.GetEncoding("EUC-JP")
             Dim sjis As Encoding = Encoding.GetEncoding(932)
 
             ' A failed download or read closes and deletes the temp file, shows the error and
@@ -85,12 +85,12 @@ Public Class Form1
                         Using wc As New System.Net.WebClient()
                             Using stream2 As System.IO.Stream = wc.OpenRead(RegionUrl(Region))
 
-                                Using sr2 As New System.IO.StreamReader(stream2, utf8)
-                                    Dim reader2 As String = sr2.ReadToEnd()
+                                Using sr2 As New System.IO.StreamReader(stream2, eucjp)
+                                    Dim page As String = sr2.ReadToEnd()
                                     ' The page is decoded as EUC-JP and written through the Shift_JIS
                                     ' writer. Its own line breaks carry into the temp file, so each
                                     ' marker call can be read back as one line.
-                                    bWriter2.WriteLine(sjis.GetString(Encoding.Convert(utf8, sjis, utf8.GetBytes(reader2))))
+                                    bWriter2.WriteLine(sjis.GetString(Encoding.Convert(eucjp, sjis, eucjp.GetBytes(page))))
                                 End Using
                             End Using
                         End Using
