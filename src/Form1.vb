@@ -21,13 +21,11 @@ Public Class Form1
         Dim Reader As System.IO.StreamReader
         Dim i As Integer
         Dim CSVDATA(-1) As String
-        Dim Fields(-1) As String
         Dim Word As String = "myGmapAddMarker(mygmap_map"
         Dim Str1, Str2, Str3 As String
         Str1 = ""
         Str2 = ""
         Str3 = ""
-        Dim str4 As String = ""
         Dim Comment As String = ""
 
         Dim bWriter As StreamWriter
@@ -150,17 +148,15 @@ Public Class Form1
                 ' is skipped by the empty-string test, so only the first copy of each line is
                 ' kept.
                 If cnt > 0 And c <> String.Empty And HasString(c, Word) Then
-                    ReDim Fields(j)
-                    Fields(j) = c
-                    Dim Str5() As String
+                    Dim Fields() As String
 
-                    Str5 = Split(Fields(j), ",")
+                    Fields = Split(c, ",")
                     ' Field 1 is written first and field 2 second. For a line "p,a,b,c" the output
                     ' is "a,b,<comment>". The line needs at least four comma-separated fields, or
-                    ' Str5(3) is out of range.
-                    Str1 = Str5(2)
-                    Str2 = Str5(1)
-                    Str3 = Str5(3)
+                    ' Fields(3) is out of range.
+                    Str1 = Fields(2)
+                    Str2 = Fields(1)
+                    Str3 = Fields(3)
                     Comment = TextBox1.Text
                     If TextBox1.Text = "" Then
                         ' A blank comment becomes two double quotes, which is an empty quoted CSV
@@ -177,9 +173,8 @@ Public Class Form1
             Next
 
             bWriter3.Close()
-            str4 = SaveFileDialog1.FileName & "tmp"
 
-            System.IO.File.Delete(str4)
+            System.IO.File.Delete(SaveFileDialog1.FileName & "tmp")
             MessageBox.Show("POIを作成しました。")
             Button1.Enabled = True
             Button2.Enabled = True
